@@ -68,7 +68,7 @@ Public Class Form1
     ''' </summary>
     Public Function isvalid() As Boolean
         isvalid = True
-        ErrorProvider.Dispose()
+        ErrorProvider.Clear()
         If Not IsNumeric(Me.txtDealer.Text) Then
             ErrorProvider.SetError(Me.txtDealer, "Dealer ID is not valid")
             Me.txtDealer.Focus()

@@ -39,6 +39,30 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub OkMarksOnlyTheBoxesThatFailNow()
+        Using form As Form1 = ShowForm("Stopped")
+            form.btnOk.PerformClick()
+            Assert.Equal("Please enter valid Dealer ID", form.ErrorProvider.GetError(form.txtDealer))
+            Assert.Equal("Please enter valid Showroom ID", form.ErrorProvider.GetError(form.txtShowroom))
+            Assert.Equal("Please provide the valid location.", form.ErrorProvider.GetError(form.txtlocation))
+            Assert.False(form.lblmsg.Visible)
+
+            form.txtDealer.Text = "12x"
+            form.txtShowroom.Text = "3"
+            form.txtlocation.Text = "/tmp"
+            form.btnOk.PerformClick()
+            Assert.Equal("Dealer ID is not valid", form.ErrorProvider.GetError(form.txtDealer))
+            Assert.Equal("", form.ErrorProvider.GetError(form.txtShowroom) & form.ErrorProvider.GetError(form.txtlocation))
+            Assert.False(form.lblmsg.Visible)
+
+            form.txtDealer.Text = "12"
+            form.btnOk.PerformClick()
+            Assert.Equal("", form.ErrorProvider.GetError(form.txtDealer))
+            Assert.True(form.lblmsg.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoadWarnsAndDisablesTheTrayItemsWhenTheServiceIsNotInstalled()
         Dim warning As String = Nothing
         Using closer As New Timer With {.Interval = 100}
