@@ -19,6 +19,15 @@ Public Class Form1Tests
     End Function
 
     <Fact>
+    Public Sub StartBuildsTheWindowWithItsTrayIconAndMenu()
+        Using form As New Form1
+            Assert.Equal("Export To POS", form.Text)
+            Assert.NotNull(form.ExportNotify.Icon)
+            Assert.Same(form.Openmenu, form.ExportNotify.ContextMenu.MenuItems(3))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OkStoresTheThreeValuesAndEmptiesTheBoxes()
         Dim fileName As String = Path.Combine(Application.StartupPath, "ETPOS_Info.xml")
         File.Delete(fileName)
@@ -62,21 +71,37 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    Private closedCaption As String
+
+    ' Closes the next window that opens over Form1, a message box or a dialog, keeping its caption.
+    Private Function CloseNextDialog() As Timer
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    Dim shown As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                    If TypeOf shown Is Form1 Then Return
+                                    closedCaption = shown.Text
+                                    shown.Close()
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
     <Fact>
     Public Sub LoadWarnsAndDisablesTheTrayItemsWhenTheServiceIsNotInstalled()
-        Dim warning As String = Nothing
-        Using closer As New Timer With {.Interval = 100}
-            AddHandler closer.Tick, Sub()
-                                        Dim shown As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                                        If TypeOf shown Is Form1 Then Return
-                                        warning = shown.Text
-                                        shown.Close()
-                                    End Sub
-            closer.Start()
-            Using form As Form1 = ShowForm(Nothing)
-                Assert.Equal("Warning", warning)
-                Assert.False(form.Startmenu.Enabled Or form.Stopmenu.Enabled)
-            End Using
+        Using closer As Timer = CloseNextDialog(), form As Form1 = ShowForm(Nothing)
+            Assert.Equal("Warning", closedCaption)
+            Assert.False(form.Startmenu.Enabled Or form.Stopmenu.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BrowsePutsTheDialogsFolderIntoLocation()
+        Using form As Form1 = ShowForm("Stopped"), closer As Timer = CloseNextDialog()
+            form.txtlocation.Text = "/old"
+            form.BrowserFolder.SelectedPath = "/tmp"
+            form.btnBrowse.PerformClick()
+            Assert.NotNull(closedCaption)
+            Assert.Equal("/tmp", form.txtlocation.Text)
         End Using
     End Sub
 
