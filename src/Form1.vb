@@ -126,25 +126,33 @@ Public Class Form1
 
     Private Sub Startmenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Startmenu.Click
         ' Only a fully Stopped service is started, and pending states are ignored. Start does not
-        ' wait, so Status after Refresh may still be StartPending.
-        If ExportServiceController.Status = ServiceControllerStatus.Stopped Then
-            ExportServiceController.Start()
-            ExportServiceController.Refresh()
-            Stopmenu.Checked = False
-            Startmenu.Checked = True
-        End If
+        ' wait, so Status after Refresh may still be StartPending. A refused start is shown.
+        Try
+            If ExportServiceController.Status = ServiceControllerStatus.Stopped Then
+                ExportServiceController.Start()
+                ExportServiceController.Refresh()
+                Stopmenu.Checked = False
+                Startmenu.Checked = True
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
     Private Sub Stopmenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Stopmenu.Click
-        If ExportServiceController.Status = ServiceControllerStatus.Running Then
-            ' Stop is requested only if the service reports that it accepts stop requests.
-            If ExportServiceController.CanStop = True Then
-                ExportServiceController.Stop()
-                ExportServiceController.Refresh()
-                Stopmenu.Checked = True
-                Startmenu.Checked = False
+        Try
+            If ExportServiceController.Status = ServiceControllerStatus.Running Then
+                ' Stop is requested only if the service reports that it accepts stop requests.
+                If ExportServiceController.CanStop = True Then
+                    ExportServiceController.Stop()
+                    ExportServiceController.Refresh()
+                    Stopmenu.Checked = True
+                    Startmenu.Checked = False
+                End If
             End If
-        End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
     Private Sub Openmenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Openmenu.Click

@@ -73,14 +73,14 @@ Public Class Form1Tests
 
     Private closedCaption As String
 
-    ' Closes the next window that opens over Form1, a message box or a dialog, keeping its caption.
+    ' Answers OK to the next window that opens over Form1, a message box or a dialog, keeping its caption.
     Private Function CloseNextDialog() As Timer
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick, Sub()
                                     Dim shown As Form = Application.OpenForms(Application.OpenForms.Count - 1)
                                     If TypeOf shown Is Form1 Then Return
                                     closedCaption = shown.Text
-                                    shown.Close()
+                                    shown.DialogResult = DialogResult.OK
                                 End Sub
         closer.Start()
         Return closer
@@ -116,6 +116,14 @@ Public Class Form1Tests
             Assert.True(form.Startmenu.Checked)
             Assert.False(form.Stopmenu.Checked)
         End Using
+
+        ' A start that the service manager refuses is shown as a warning, and the marks stay.
+        Using form As Form1 = ShowForm("Stopped"), closer As Timer = CloseNextDialog(),
+              held As New FileStream(ServiceFile, FileMode.Open, FileAccess.Read, FileShare.Read)
+            form.Startmenu.PerformClick()
+            Assert.Equal("Warning", closedCaption)
+            Assert.True(form.Stopmenu.Checked)
+        End Using
     End Sub
 
     <Fact>
@@ -127,6 +135,13 @@ Public Class Form1Tests
             Assert.Equal("Stopped", File.ReadAllText(ServiceFile))
             Assert.True(form.Stopmenu.Checked)
             Assert.False(form.Startmenu.Checked)
+        End Using
+
+        Using form As Form1 = ShowForm("Running"), closer As Timer = CloseNextDialog(),
+              held As New FileStream(ServiceFile, FileMode.Open, FileAccess.Read, FileShare.Read)
+            form.Stopmenu.PerformClick()
+            Assert.Equal("Warning", closedCaption)
+            Assert.True(form.Startmenu.Checked)
         End Using
     End Sub
 
