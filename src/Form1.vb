@@ -50,8 +50,9 @@ Public Class Form1
 
             End If
         Catch ex As Exception
-            ' Any failure while saving only hides the success label, and no error is shown.
+            ' A failure while saving hides the success label and shows why nothing was stored.
             Me.lblmsg.Visible = False
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -98,10 +99,10 @@ Public Class Form1
     End Function
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        BrowserFolder.ShowDialog()
-        ' After Cancel, SelectedPath keeps its earlier value, which is empty on first use, and
-        ' that value still overwrites the box.
-        Me.txtlocation.Text = BrowserFolder.SelectedPath.ToString
+        ' After Cancel the box keeps its value.
+        If BrowserFolder.ShowDialog() = DialogResult.OK Then
+            Me.txtlocation.Text = BrowserFolder.SelectedPath.ToString
+        End If
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
