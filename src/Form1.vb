@@ -21,18 +21,18 @@ Public Class Form1
         Try
             If Me.isvalid = True Then
                 Dim _table As DataTable
-                Dim _rows As DataRow
+                Dim _row As DataRow
                 _table = New DataTable
 
-                _rows = _table.NewRow
+                _row = _table.NewRow
                 _table.Columns.Add("Dealer_id")
                 _table.Columns.Add("Showroom_id")
                 _table.Columns.Add("Location")
 
-                _rows("Dealer_id") = Me.txtDealer.Text
-                _rows("Showroom_id") = Me.txtShowroom.Text
-                _rows("Location") = Me.txtlocation.Text
-                _table.Rows.Add(_rows)
+                _row("Dealer_id") = Me.txtDealer.Text
+                _row("Showroom_id") = Me.txtShowroom.Text
+                _row("Location") = Me.txtlocation.Text
+                _table.Rows.Add(_row)
 
                 Dim _xmlds As DataSet = New DataSet
                 _xmlds.Tables.Add(_table)
