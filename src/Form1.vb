@@ -101,7 +101,7 @@ Public Class Form1
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         ' After Cancel the box keeps its value.
         If BrowserFolder.ShowDialog() = DialogResult.OK Then
-            Me.txtlocation.Text = BrowserFolder.SelectedPath.ToString
+            Me.txtlocation.Text = BrowserFolder.SelectedPath
         End If
     End Sub
 
